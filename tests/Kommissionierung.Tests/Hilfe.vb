@@ -1,0 +1,110 @@
+' Was die Tests brauchen: die Einstellungsdatei, Zeilen in der Test-Datenbank, Formulare zeigen,
+' Knöpfe drücken und modale Fenster beantworten. Alle Tests laufen auf einem Thread (nunit3-console
+' --workers=0), denn My.Forms hält ein Formular je Thread.
+Imports System.IO
+Imports System.Reflection
+
+<SetUpFixture>
+Public Class Hilfe
+    Public Shared ReadOnly Datei As String = Environment.GetEnvironmentVariable("EINSTELLUNGEN")
+    Public Const Verbindung As String = "Server=127.0.0.1;Database=kommissionierung;Uid=kommi;Pwd=kommi;"
+
+    Private Shared gefunden As String
+    Private Shared WithEvents tmAntworten As Timer
+    Public Shared ReadOnly Antworten As New Queue(Of Object)
+    Public Shared ReadOnly Meldungen As New List(Of String)
+
+    <OneTimeSetUp>
+    Public Sub Vorher()
+        Directory.CreateDirectory(Path.GetDirectoryName(Datei))
+        If File.Exists(Datei) Then gefunden = File.ReadAllText(Datei)
+        tmAntworten = New Timer With {.Interval = 50, .Enabled = True}
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub Nachher()
+        tmAntworten.Dispose()
+        If gefunden Is Nothing Then File.Delete(Datei) Else File.WriteAllText(Datei, gefunden)
+    End Sub
+
+    ' Ein frisches Programm: neue Formulare, die gegebenen Einstellungen, leere Tabellen.
+    Public Shared Sub Neu(ByVal ParamArray werte() As String)
+        With My.Forms
+            .fmStart = Nothing : .fmAnmeldung = Nothing : .fmEinstellungen = Nothing
+            .fmServer = Nothing : .fmVorgangsliste = Nothing : .fmPositionen = Nothing
+        End With
+        Antworten.Clear()
+        Meldungen.Clear()
+        Dim xml As New Text.StringBuilder("<Einstellungen>")
+        For Each schluessel In {"sql", "connString", "Server", "Datenbank", "Benutzer", "Passwort", "Mandant", "Auftragsart", "Lager", "letzterBenutzer", "Version"}
+            Dim i As Integer = Array.IndexOf(werte, schluessel)
+            xml.Append("<" & schluessel & ">" & If(i >= 0, werte(i + 1), "") & "</" & schluessel & ">")
+        Next
+        File.WriteAllText(Datei, xml.Append("</Einstellungen>").ToString())
+        For Each tabelle In {"Mandant", "Auftrag_Art", "Lagerort", "Mitarbeiter", "Artikel", "Auftrag", "Positionen", "Zeitmessung", "Seriennummer", "Artikel_Ser"}
+            Sql("DELETE FROM " & tabelle)
+        Next
+    End Sub
+
+    ' Einstellungen und Stammdaten, mit denen die Jobs laufen: Mandant 1, Auftragsart 1, Lager 1.
+    Public Shared Sub NeuMitDaten(ByVal ParamArray werte() As String)
+        Neu({"sql", "mysql", "connString", Verbindung, "Mandant", "1", "Auftragsart", "1", "Lager", "1"}.Concat(werte).ToArray())
+        Sql("INSERT INTO Mandant VALUES ('1', 'Nord GmbH'), ('2', 'Süd GmbH')")
+        Sql("INSERT INTO Auftrag_Art VALUES ('1', 'Lieferschein'), ('2', 'Rechnung')")
+        Sql("INSERT INTO Lagerort VALUES ('1', 'Halle A', NULL), ('2', 'Halle B', NULL), ('3', 'Sperrlager', 5)")
+        Sql("INSERT INTO Mitarbeiter VALUES (7, '1', 'anna', 'geheim', 0), (8, '1', 'bernd', 'b', 1), (9, '1', 'chef', 'c', 2), (10, '2', 'dora', 'd', 0)")
+    End Sub
+
+    Public Shared Function Sql(ByVal text As String, ByVal ParamArray werte() As Object) As Object
+        Using conn As New MySqlConnector.MySqlConnection(Verbindung)
+            conn.Open()
+            Dim cmd As New MySqlConnector.MySqlCommand(text, conn)
+            For i = 0 To werte.Length - 1
+                cmd.Parameters.AddWithValue("@" & i, werte(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Public Shared Function Einstellung(ByVal schluessel As String) As String
+        Return New cl_Datei().LeseXML(schluessel)
+    End Function
+
+    ' Zeigt ein Formular und wartet, bis es aktiv ist und sein Activated gelaufen ist.
+    Public Shared Sub Zeige(ByVal form As Form)
+        form.Show()
+        Warte(Function() Form.ActiveForm Is form)
+    End Sub
+
+    Public Shared Sub Warte(ByVal bedingung As Func(Of Boolean))
+        Dim bis As Date = Date.Now.AddSeconds(10)
+        Do Until bedingung()
+            If Date.Now > bis Then Assert.Fail("Zeit abgelaufen")
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Application.DoEvents()
+    End Sub
+
+    ' Ein Tipp auf den Knopf, auch auf einem Formular, das nicht gezeigt wird.
+    Public Shared Sub Druecke(ByVal knopf As Button)
+        GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(knopf, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ' Beantwortet jedes modale Fenster mit der nächsten Antwort: ein DialogResult, oder ein Text,
+    ' der ins Eingabefeld kommt. Sein Text kommt in Meldungen.
+    Private Shared Sub tmAntworten_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmAntworten.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Modal OrElse Not f.Visible Then Continue For
+            Dim feld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Meldungen.Add(If(feld IsNot Nothing, CStr(feld.GetValue(f)), f.Controls.OfType(Of Label)().First().Text))
+            Dim antwort As Object = If(Antworten.Count > 0, Antworten.Dequeue(), DialogResult.Cancel)
+            If TypeOf antwort Is String Then
+                f.Controls.OfType(Of TextBox)().First().Text = CStr(antwort)
+                antwort = DialogResult.OK
+            End If
+            f.DialogResult = CType(antwort, DialogResult)
+        Next
+    End Sub
+End Class

@@ -1,0 +1,30 @@
+Public Class ServerTests
+    Private Function Eingeben(ByVal server As String) As fmServer
+        Dim f As fmServer = My.Forms.fmServer
+        Hilfe.Zeige(f)
+        f.txtServer.Text = server
+        f.txtDatenbank.Text = "kommissionierung"
+        f.txtBenutzer.Text = "kommi"
+        f.txtPasswort.Text = "kommi"
+        f.rbMySQL.Checked = True
+        Return f
+    End Function
+
+    <Test>
+    Public Sub Testverbindung_speichert_MySQL_Verbindung_und_meldet_Erfolg()
+        Hilfe.Neu()
+        Hilfe.Druecke(Eingeben("127.0.0.1").btnTestverbindung)
+        Assert.AreEqual({"Testverbindung erfolgreich!"}, Hilfe.Meldungen)
+        Assert.AreEqual("mysql", Hilfe.Einstellung("sql"))
+        Assert.AreEqual(Hilfe.Verbindung, Hilfe.Einstellung("connString"))
+        Assert.AreEqual("kommi", Hilfe.Einstellung("Benutzer"))
+    End Sub
+
+    <Test>
+    Public Sub Testverbindung_zu_unbekanntem_Server_scheitert()
+        Hilfe.Neu()
+        ' Auf dieser Adresse der Loopback hört kein Server.
+        Hilfe.Druecke(Eingeben("127.0.0.2").btnTestverbindung)
+        Assert.AreEqual({"Keine Verbindung zur Datenbank!"}, Hilfe.Meldungen)
+    End Sub
+End Class
