@@ -16,7 +16,7 @@ Public Class fmAnmeldung
     End Sub
 
 #Region "2-Problemen"
-    Private Sub fmAnmeldung_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.GotFocus
+    Private Sub fmAnmeldung_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.GotFocus, MyBase.Activated
 
         Dim dr As DataRow
         Dim ds As DataSet

@@ -36,7 +36,7 @@ Public Class fmEinstellungen
     ''' Runs on every focus, so the connection check and all three lists are reloaded each time the
     ''' form is activated.
     ''' </summary>
-    Private Sub Einstellungen_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub Einstellungen_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
         strSQLType = cl_Dateien.LeseXML("sql")
 
         ' Both connection values are blanked before hiding, so server settings must be entered

@@ -46,7 +46,7 @@ Partial Public Class fmPositionen
         e.Cancel = True
     End Sub
 
-    Private Sub KundenListe_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub KundenListe_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
         strSQLType = cl_Dateien.LeseXML("sql")
         Dim start As Integer = 0
         Dim end_ As Integer = 1

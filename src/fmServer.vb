@@ -125,7 +125,7 @@ Public Class fmServer
     ''' <summary>
     ''' Any stored sql value other than mssql or mysql leaves both radio buttons as they were.
     ''' </summary>
-    Private Sub Server_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub Server_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated
 
         txtServer.Text = cl_Dateien.LeseXML("Server")
         txtDatenbank.Text = cl_Dateien.LeseXML("Datenbank")

@@ -37,7 +37,7 @@ Public Class fmStart
 
 #End Region
 
-    Private Sub Start_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub Start_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
         strSQLType = cl_Dateien.LeseXML("sql")
         Dim strTest As String = "10.5.2009"
         Dim strTagesdatum As String

@@ -10,7 +10,7 @@ Public Class fmVorgangsliste
     ''' <summary>
     ''' This runs on every focus, so the list is reloaded each time the form comes back into view.
     ''' </summary>
-    Private Sub fmVorgangsliste_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub fmVorgangsliste_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus, Me.Activated
         Dim Mandant As String
         Dim Auftragsart As String
 
