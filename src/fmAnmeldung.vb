@@ -95,6 +95,7 @@ Public Class fmAnmeldung
 
                 boAngemeldet = True
                 fmStart.btAnmelden.Text = "Abmelden"
+                fmStart.lblBenutzer.Text = cl_Datei.LeseXML("letzterBenutzer")
                 Me.Hide()
             Else
                 boAngemeldet = False

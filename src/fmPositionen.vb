@@ -249,9 +249,7 @@ Partial Public Class fmPositionen
         Else
             drAuftrag = dtAuftrag.NewRow
             drAuftrag("Auftrag") = fmStart.strVorgangsnummer
-            ' This branch stores the zero-based list index in Position, not the Pos value used
-            ' above.
-            drAuftrag("Position") = intPosition.ToString
+            drAuftrag("Position") = lblPos.Text
             drAuftrag("Lieferanzahl") = CDbl(douAnzahl)
             drAuftrag("Zaehler") = lblZaehler.Text
             ' A position that already has a row is not added again, so the first booked quantity
