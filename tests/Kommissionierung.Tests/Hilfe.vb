@@ -55,6 +55,33 @@ Public Class Hilfe
         Sql("INSERT INTO Mitarbeiter VALUES (7, '1', 'anna', 'geheim', 0), (8, '1', 'bernd', 'b', 1), (9, '1', 'chef', 'c', 2), (10, '2', 'dora', 'd', 0)")
     End Sub
 
+    ' Auftrag 100 (V-100) mit vier Positionen; nach Lagerort: B-200 (Pos 2, zwei Stück mit
+    ' Seriennummer), C-300 (Pos 3, 4), A-100 (Pos 1, 3), D-400 (Pos 4, 1).
+    Public Shared Sub Auftrag()
+        Sql("INSERT INTO Artikel VALUES (1, 'A-100', '4001', 'L1', 'R03', 10, 'False'), (2, 'B-200', '4002', 'L2', 'R01', 5, 'True'), " &
+            "(3, 'C-300', '4003', 'L3', 'R02', 8, 'False'), (4, 'D-400', '4004', 'L4', 'R04', 1, NULL)")
+        Sql("INSERT INTO Auftrag VALUES (100, 'V-100', '1', '1', 1, '2026-12-01')")
+        Sql("INSERT INTO Positionen (Zaehler, Auftrag, Pos, Artikel, Anzahl, Lieferanzahl) VALUES (501, 100, 1, 1, 3, 0), (502, 100, 2, 2, 2, 0), (503, 100, 3, 3, 4, 0), (504, 100, 4, 4, 1, 0)")
+        Sql("INSERT INTO Artikel_Ser VALUES (2, 'S1', 1), (2, 'S2', 3)")
+    End Sub
+
+    ' Meldet anna über die Anmeldung an.
+    Public Shared Sub Anmelden()
+        Dim f As fmAnmeldung = My.Forms.fmAnmeldung
+        Zeige(f)
+        f.cbAnmeldename.SelectedItem = "anna"
+        f.txtPasswort.Text = "geheim"
+        Druecke(f.btAnmelden)
+    End Sub
+
+    ' Kommissionieren über die Vorgangsnummer im Startfenster; gibt die gezeigten Positionen zurück.
+    Public Shared Function Kommissioniere(ByVal nummer As String) As fmPositionen
+        My.Forms.fmStart.txtVorgangsnummer.Text = nummer
+        Druecke(My.Forms.fmStart.btBearbStart)
+        Warte(Function() Form.ActiveForm Is My.Forms.fmPositionen)
+        Return My.Forms.fmPositionen
+    End Function
+
     Public Shared Function Sql(ByVal text As String, ByVal ParamArray werte() As Object) As Object
         Using conn As New MySqlConnector.MySqlConnection(Verbindung)
             conn.Open()
@@ -88,15 +115,20 @@ Public Class Hilfe
 
     ' Ein Tipp auf den Knopf, auch auf einem Formular, das nicht gezeigt wird.
     Public Shared Sub Druecke(ByVal knopf As Button)
-        GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(knopf, {EventArgs.Empty})
+        Loese(knopf, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ' Löst ein Ereignis des Steuerelements aus, wie es Maus oder Tastatur tun.
+    Public Shared Sub Loese(ByVal element As Control, ByVal methode As String, ByVal e As EventArgs)
+        element.GetType().GetMethod(methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(element, {e})
         Application.DoEvents()
     End Sub
 
-    ' Beantwortet jedes modale Fenster mit der nächsten Antwort: ein DialogResult, oder ein Text,
-    ' der ins Eingabefeld kommt. Sein Text kommt in Meldungen.
+    ' Beantwortet das modale Fenster, sobald es aktiv ist, einmal mit der nächsten Antwort: ein
+    ' DialogResult, oder ein Text, der ins Eingabefeld kommt. Sein Text kommt in Meldungen.
     Private Shared Sub tmAntworten_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmAntworten.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Modal OrElse Not f.Visible Then Continue For
+        Dim f As Form = Form.ActiveForm
+        If f IsNot Nothing AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then
             Dim feld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Meldungen.Add(If(feld IsNot Nothing, CStr(feld.GetValue(f)), f.Controls.OfType(Of Label)().First().Text))
             Dim antwort As Object = If(Antworten.Count > 0, Antworten.Dequeue(), DialogResult.Cancel)
@@ -105,6 +137,6 @@ Public Class Hilfe
                 antwort = DialogResult.OK
             End If
             f.DialogResult = CType(antwort, DialogResult)
-        Next
+        End If
     End Sub
 End Class

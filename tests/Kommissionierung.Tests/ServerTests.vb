@@ -27,4 +27,13 @@ Public Class ServerTests
         Hilfe.Druecke(Eingeben("127.0.0.2").btnTestverbindung)
         Assert.AreEqual({"Keine Verbindung zur Datenbank!"}, Hilfe.Meldungen)
     End Sub
+
+    <Test>
+    Public Sub Zeigt_die_gespeicherte_Verbindung()
+        Hilfe.Neu("sql", "mysql", "Server", "db1", "Datenbank", "lager", "Benutzer", "ich", "Passwort", "pw")
+        Dim f As fmServer = My.Forms.fmServer
+        Hilfe.Zeige(f)
+        Assert.AreEqual({"db1", "lager", "ich", "pw"}, {f.txtServer.Text, f.txtDatenbank.Text, f.txtBenutzer.Text, f.txtPasswort.Text})
+        Assert.IsTrue(f.rbMySQL.Checked)
+    End Sub
 End Class

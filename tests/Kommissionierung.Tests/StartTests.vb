@@ -26,4 +26,17 @@ Public Class StartTests
             My.Forms.fmStart = Nothing
         End Try
     End Sub
+
+    <Test>
+    Public Sub Beenden_nur_nach_Ja()
+        Hilfe.Neu()
+        Dim f As fmStart = My.Forms.fmStart
+        Hilfe.Antworten.Enqueue(DialogResult.No)
+        Hilfe.Druecke(f.btBeenden)
+        Assert.IsFalse(f.IsDisposed)
+        Hilfe.Antworten.Enqueue(DialogResult.Yes)
+        Hilfe.Druecke(f.btBeenden)
+        Assert.AreEqual({"Möchten Sie das Programm wirklich beenden?", "Möchten Sie das Programm wirklich beenden?"}, Hilfe.Meldungen)
+        Assert.IsTrue(f.IsDisposed)
+    End Sub
 End Class

@@ -1,0 +1,59 @@
+Public Class AnmeldungTests
+    <Test>
+    Public Sub Anmelden_mit_Passwort()
+        Hilfe.NeuMitDaten("letzterBenutzer", "bernd")
+        Dim f As fmAnmeldung = My.Forms.fmAnmeldung
+        Hilfe.Zeige(f)
+        Assert.AreEqual({"anna", "bernd"}, f.cbAnmeldename.Items)
+        Assert.AreEqual("bernd", f.cbAnmeldename.SelectedItem)
+
+        f.cbAnmeldename.SelectedItem = "anna"
+        f.txtPasswort.Text = "geheim"
+        Hilfe.Druecke(f.btAnmelden)
+        Assert.IsTrue(f.boAngemeldet)
+        Assert.AreEqual("anna", My.Forms.fmStart.lblBenutzer.Text)
+        Assert.AreEqual("Abmelden", My.Forms.fmStart.btAnmelden.Text)
+        Assert.AreEqual("anna", Hilfe.Einstellung("letzterBenutzer"))
+        Assert.IsEmpty(Hilfe.Meldungen)
+    End Sub
+
+    <Test>
+    Public Sub Falsches_Passwort_bleibt_abgemeldet()
+        Hilfe.NeuMitDaten()
+        Dim f As fmAnmeldung = My.Forms.fmAnmeldung
+        Hilfe.Zeige(f)
+        f.cbAnmeldename.SelectedItem = "anna"
+        f.txtPasswort.Text = "falsch"
+        Hilfe.Druecke(f.btAnmelden)
+        Assert.AreEqual({"Falsche Eingabe!"}, Hilfe.Meldungen)
+        Assert.IsFalse(f.boAngemeldet)
+        Assert.AreEqual("Nicht angemeldet!", My.Forms.fmStart.lblBenutzer.Text)
+    End Sub
+
+    <Test>
+    Public Sub Anmelden_mit_Barcode()
+        Hilfe.NeuMitDaten()
+        Dim f As fmAnmeldung = My.Forms.fmAnmeldung
+        Hilfe.Zeige(f)
+        f.txtPasswort.Text = "LOGIN0USERID8"
+        Hilfe.Loese(f.txtPasswort, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+        Assert.IsTrue(f.boAngemeldet)
+        Assert.AreEqual("bernd", My.Forms.fmStart.lblBenutzer.Text)
+        Assert.AreEqual("bernd", Hilfe.Einstellung("letzterBenutzer"))
+    End Sub
+
+    <Test>
+    Public Sub Abmelden()
+        Hilfe.NeuMitDaten()
+        Hilfe.Anmelden()
+        Dim s As fmStart = My.Forms.fmStart
+        s.txtVorgangsnummer.Text = "V-100"
+        Hilfe.Druecke(s.btAnmelden)
+        Assert.AreEqual("Anmelden", s.btAnmelden.Text)
+        Assert.IsFalse(My.Forms.fmAnmeldung.boAngemeldet)
+        For Each c As Control In {s.btBearbStart, s.btBearbUebertragen, s.txtVorgangsnummer, s.btnVorgangsliste}
+            Assert.IsFalse(c.Enabled, c.Name)
+        Next
+        Assert.AreEqual(" Vorgangsnummer", s.txtVorgangsnummer.Text)
+    End Sub
+End Class
