@@ -8,12 +8,7 @@ Public Class AbgleichTests
         Hilfe.NeuMitDaten()
         Hilfe.Auftrag()
         Hilfe.Anmelden()
-        Dim p As fmPositionen = Hilfe.Kommissioniere("V-100")
-        Hilfe.Antworten.Enqueue("S1")
-        Hilfe.Antworten.Enqueue("S2")
-        For i = 1 To 4
-            Hilfe.Druecke(p.btKomplett)
-        Next
+        Dim p As fmPositionen = Hilfe.KommissioniereAlles()
         Hilfe.Antworten.Enqueue(DialogResult.OK)
         Hilfe.Druecke(My.Forms.fmStart.btBearbUebertragen)
         Assert.AreEqual("Abgleich erfolgreich durchgeführt!", Hilfe.Meldungen.Last())

@@ -7,9 +7,7 @@ Public Class AnmeldungTests
         Assert.AreEqual({"anna", "bernd"}, f.cbAnmeldename.Items)
         Assert.AreEqual("bernd", f.cbAnmeldename.SelectedItem)
 
-        f.cbAnmeldename.SelectedItem = "anna"
-        f.txtPasswort.Text = "geheim"
-        Hilfe.Druecke(f.btAnmelden)
+        Hilfe.Anmelden()
         Assert.IsTrue(f.boAngemeldet)
         Assert.AreEqual("anna", My.Forms.fmStart.lblBenutzer.Text)
         Assert.AreEqual("Abmelden", My.Forms.fmStart.btAnmelden.Text)

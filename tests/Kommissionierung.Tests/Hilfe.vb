@@ -82,6 +82,17 @@ Public Class Hilfe
         Return My.Forms.fmPositionen
     End Function
 
+    ' Bucht alle Positionen von V-100 zu 100 %, mit den Seriennummern S1 und S2.
+    Public Shared Function KommissioniereAlles() As fmPositionen
+        Dim p As fmPositionen = Kommissioniere("V-100")
+        Antworten.Enqueue("S1")
+        Antworten.Enqueue("S2")
+        For i = 1 To 4
+            Druecke(p.btKomplett)
+        Next
+        Return p
+    End Function
+
     Public Shared Function Sql(ByVal text As String, ByVal ParamArray werte() As Object) As Object
         Using conn As New MySqlConnector.MySqlConnection(Verbindung)
             conn.Open()

@@ -47,12 +47,7 @@ Public Class PositionenTests
     Public Sub Komplett_mit_Seriennummern_je_Stueck()
         Hilfe.NeuMitDaten()
         Hilfe.Auftrag()
-        Dim p As fmPositionen = Hilfe.Kommissioniere("V-100")
-        Hilfe.Antworten.Enqueue("S1")
-        Hilfe.Antworten.Enqueue("S2")
-        For i = 1 To 4
-            Hilfe.Druecke(p.btKomplett)
-        Next
+        Dim p As fmPositionen = Hilfe.KommissioniereAlles()
         Assert.AreEqual({"Bitte geben Sie die Seriennummer ein:", "Bitte geben Sie die Seriennummer ein:"}, Hilfe.Meldungen)
         Assert.AreEqual({"2:2", "2:2", "3:4", "1:3", "4:1"}, Buchungen(p))
         Assert.AreEqual({"502:S1:B-200", "502:S2:B-200"}, p.dtSeriennummer.Rows.Cast(Of DataRow)().Select(Function(r) r("Posten").ToString() & ":" & r("Seriennummer").ToString() & ":" & r("Artikelnummer").ToString()))
