@@ -42,27 +42,27 @@ Public Class Hilfe
         Next
         File.WriteAllText(Datei, xml.Append("</Einstellungen>").ToString())
         For Each tabelle In {"Mandant", "Auftrag_Art", "Lagerort", "Mitarbeiter", "Artikel", "Auftrag", "Positionen", "Zeitmessung", "Seriennummer", "Artikel_Ser"}
-            Sql("DELETE FROM " & tabelle)
+            Lies("DELETE FROM " & tabelle)
         Next
     End Sub
 
     ' Einstellungen und Stammdaten, mit denen die Jobs laufen: Mandant 1, Auftragsart 1, Lager 1.
     Public Shared Sub NeuMitDaten(ByVal ParamArray werte() As String)
         Neu({"sql", "mysql", "connString", Verbindung, "Mandant", "1", "Auftragsart", "1", "Lager", "1"}.Concat(werte).ToArray())
-        Sql("INSERT INTO Mandant VALUES ('1', 'Nord GmbH'), ('2', 'Süd GmbH')")
-        Sql("INSERT INTO Auftrag_Art VALUES ('1', 'Lieferschein'), ('2', 'Rechnung')")
-        Sql("INSERT INTO Lagerort VALUES ('1', 'Halle A', NULL), ('2', 'Halle B', NULL), ('3', 'Sperrlager', 5)")
-        Sql("INSERT INTO Mitarbeiter VALUES (7, '1', 'anna', 'geheim', 0), (8, '1', 'bernd', 'b', 1), (9, '1', 'chef', 'c', 2), (10, '2', 'dora', 'd', 0)")
+        Einfuegen("Mandant", {"1", "Nord GmbH"}, {"2", "Süd GmbH"})
+        Einfuegen("Auftrag_Art", {"1", "Lieferschein"}, {"2", "Rechnung"})
+        Einfuegen("Lagerort", {"1", "Halle A", Nothing}, {"2", "Halle B", Nothing}, {"3", "Sperrlager", 5})
+        Einfuegen("Mitarbeiter", {7, "1", "anna", "geheim", 0}, {8, "1", "bernd", "b", 1}, {9, "1", "chef", "c", 2}, {10, "2", "dora", "d", 0})
     End Sub
 
     ' Auftrag 100 (V-100) mit vier Positionen; nach Lagerort: B-200 (Pos 2, zwei Stück mit
     ' Seriennummer), C-300 (Pos 3, 4), A-100 (Pos 1, 3), D-400 (Pos 4, 1).
     Public Shared Sub Auftrag()
-        Sql("INSERT INTO Artikel VALUES (1, 'A-100', '4001', 'L1', 'R03', 10, 'False'), (2, 'B-200', '4002', 'L2', 'R01', 5, 'True'), " &
-            "(3, 'C-300', '4003', 'L3', 'R02', 8, 'False'), (4, 'D-400', '4004', 'L4', 'R04', 1, NULL)")
-        Sql("INSERT INTO Auftrag VALUES (100, 'V-100', '1', '1', 1, '2026-12-01')")
-        Sql("INSERT INTO Positionen (Zaehler, Auftrag, Pos, Artikel, Anzahl, Lieferanzahl) VALUES (501, 100, 1, 1, 3, 0), (502, 100, 2, 2, 2, 0), (503, 100, 3, 3, 4, 0), (504, 100, 4, 4, 1, 0)")
-        Sql("INSERT INTO Artikel_Ser VALUES (2, 'S1', 1), (2, 'S2', 3)")
+        Einfuegen("Artikel", {1, "A-100", "4001", "L1", "R03", 10, "False"}, {2, "B-200", "4002", "L2", "R01", 5, "True"},
+                  {3, "C-300", "4003", "L3", "R02", 8, "False"}, {4, "D-400", "4004", "L4", "R04", 1, Nothing})
+        Einfuegen("Auftrag", {100, "V-100", "1", "1", 1, "2026-12-01"})
+        Einfuegen("Positionen", {501, 100, 1, 1, 3, 0}, {502, 100, 2, 2, 2, 0}, {503, 100, 3, 3, 4, 0}, {504, 100, 4, 4, 1, 0})
+        Einfuegen("Artikel_Ser", {2, "S1", 1}, {2, "S2", 3})
     End Sub
 
     ' Meldet anna über die Anmeldung an.
@@ -93,14 +93,27 @@ Public Class Hilfe
         Return p
     End Function
 
-    Public Shared Function Sql(ByVal text As String, ByVal ParamArray werte() As Object) As Object
+    Public Shared Sub Einfuegen(ByVal tabelle As String, ByVal ParamArray zeilen As Object()())
+        For Each zeile In zeilen
+            Lies("INSERT INTO " & tabelle & " VALUES (" & String.Join(", ", zeile.Select(Function(w, i) "@" & i)) & ")", zeile)
+        Next
+    End Sub
+
+    ' Führt die Abfrage aus und gibt ihre Zeilen zurück: Spalten mit ":", Zeilen mit " " verbunden.
+    Public Shared Function Lies(ByVal text As String, ByVal ParamArray werte() As Object) As String
         Using conn As New MySqlConnector.MySqlConnection(Verbindung)
             conn.Open()
             Dim cmd As New MySqlConnector.MySqlCommand(text, conn)
             For i = 0 To werte.Length - 1
                 cmd.Parameters.AddWithValue("@" & i, werte(i))
             Next
-            Return cmd.ExecuteScalar()
+            Dim zeilen As New List(Of String)
+            Using r = cmd.ExecuteReader()
+                Do While r.Read()
+                    zeilen.Add(String.Join(":", Enumerable.Range(0, r.FieldCount).Select(Function(i) Convert.ToString(r(i), Globalization.CultureInfo.InvariantCulture))))
+                Loop
+            End Using
+            Return String.Join(" ", zeilen)
         End Using
     End Function
 

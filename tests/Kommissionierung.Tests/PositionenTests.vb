@@ -15,7 +15,7 @@ Public Class PositionenTests
         Hilfe.Auftrag()
         Dim p As fmPositionen = Hilfe.Kommissioniere("V-100")
         Assert.AreEqual({"1 von 4", "B-200", "R01", "True"}, {p.lblPosition.Text, p.lblArtikelnummer.Text, p.lblLagerort.Text, p.lblSNPflicht.Text})
-        Assert.AreEqual(2, Hilfe.Sql("SELECT Status FROM Auftrag WHERE Auftrag = 100"))
+        Assert.AreEqual("2", Hilfe.Lies("SELECT Status FROM Auftrag WHERE Auftrag = @0", 100))
     End Sub
 
     <Test>

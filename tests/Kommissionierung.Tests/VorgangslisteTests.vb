@@ -3,9 +3,9 @@ Public Class VorgangslisteTests
     Public Sub Offene_Auftraege_und_Kommissionieren_des_angetippten()
         Hilfe.NeuMitDaten()
         Hilfe.Auftrag()
-        Hilfe.Sql("INSERT INTO Auftrag VALUES (101, 'V-101', '1', '1', 3, '2026-11-20'), (102, 'V-102', '1', '1', 2, '2026-11-01'), " &
-                  "(103, 'V-103', '2', '1', 1, '2026-11-01'), (104, 'V-104', '1', '2', 1, '2026-11-01')")
-        Hilfe.Sql("INSERT INTO Positionen (Auftrag, Pos, Artikel, Anzahl) VALUES (101, 1, 3, 1)")
+        Hilfe.Einfuegen("Auftrag", {101, "V-101", "1", "1", 3, "2026-11-20"}, {102, "V-102", "1", "1", 2, "2026-11-01"},
+                        {103, "V-103", "2", "1", 1, "2026-11-01"}, {104, "V-104", "1", "2", 1, "2026-11-01"})
+        Hilfe.Einfuegen("Positionen", {505, 101, 1, 3, 1, 0})
         Dim f As fmVorgangsliste = My.Forms.fmVorgangsliste
         Hilfe.Druecke(My.Forms.fmStart.btnVorgangsliste)
         Hilfe.Warte(Function() Form.ActiveForm Is f)
