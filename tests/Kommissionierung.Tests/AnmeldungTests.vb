@@ -18,13 +18,9 @@ Public Class AnmeldungTests
     <Test>
     Public Sub Falsches_Passwort_bleibt_abgemeldet()
         Hilfe.NeuMitDaten()
-        Dim f As fmAnmeldung = My.Forms.fmAnmeldung
-        Hilfe.Zeige(f)
-        f.cbAnmeldename.SelectedItem = "anna"
-        f.txtPasswort.Text = "falsch"
-        Hilfe.Druecke(f.btAnmelden)
+        Hilfe.Anmelden("falsch")
         Assert.AreEqual({"Falsche Eingabe!"}, Hilfe.Meldungen)
-        Assert.IsFalse(f.boAngemeldet)
+        Assert.IsFalse(My.Forms.fmAnmeldung.boAngemeldet)
         Assert.AreEqual("Nicht angemeldet!", My.Forms.fmStart.lblBenutzer.Text)
     End Sub
 

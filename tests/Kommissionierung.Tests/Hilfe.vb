@@ -65,12 +65,12 @@ Public Class Hilfe
         Einfuegen("Artikel_Ser", {2, "S1", 1}, {2, "S2", 3})
     End Sub
 
-    ' Meldet anna über die Anmeldung an.
-    Public Shared Sub Anmelden()
+    ' Meldet anna über die Anmeldung an, mit ihrem oder dem gegebenen Passwort.
+    Public Shared Sub Anmelden(Optional ByVal passwort As String = "geheim")
         Dim f As fmAnmeldung = My.Forms.fmAnmeldung
         Zeige(f)
         f.cbAnmeldename.SelectedItem = "anna"
-        f.txtPasswort.Text = "geheim"
+        f.txtPasswort.Text = passwort
         Druecke(f.btAnmelden)
     End Sub
 
