@@ -77,7 +77,8 @@ Partial Public Class fmPositionen
                                                        & "IFNULL(Positionen.Anzahl,0), IFNULL(Artikel.Bestand,0), IFNULL(Artikel.SNPflicht,0), " _
                                                        & "IFNULL(Positionen.Zaehler,0) as zaehler, IFNULL(Positionen.Pos,0) as Position " _
                                                        & "FROM Positionen LEFT OUTER JOIN Artikel " _
-                                                       & "ON Positionen.Artikel = Artikel.Artikel WHERE Positionen.Auftrag = '" & SQLWert(fmStart.strVorgangsnummer) & "' ORDER BY Lagerort ASC;")
+                                                       & "ON Positionen.Artikel = Artikel.Artikel WHERE Positionen.Auftrag = (SELECT Auftrag.Auftrag FROM Auftrag WHERE Auftrag.Auftrag = '" & SQLWert(fmStart.strVorgangsnummer) & "' AND Auftrag.Mandant = '" _
+                                                       & SQLWert(strMandant) & "' AND Auftrag.Art = '" & SQLWert(strAuftragsart) & "') ORDER BY Lagerort ASC;")
                 cl_Datenbank.SQLCommando("UPDATE Auftrag SET Status = '2' WHERE Auftrag.Auftrag = '" & SQLWert(fmStart.strVorgangsnummer) _
                                          & "' AND Auftrag.Mandant = '" & SQLWert(strMandant) & "' AND Auftrag.Art = '" & SQLWert(strAuftragsart) & "'")
                 boDatenGeladen = True
@@ -111,7 +112,8 @@ Partial Public Class fmPositionen
 
     Private Sub btPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPosition.Click
         If txtPosition.Text <> "" Then
-            Dim intTemp As Integer = CInt(txtPosition.Text)
+            Dim intTemp As Integer = 0
+            Integer.TryParse(txtPosition.Text, intTemp)
             ' The entry is one-based, so for 5 rows the values 1 to 5 are accepted and stored as
             ' index 0 to 4.
             If intTemp <= dsPositionen.Tables("table").Rows.Count And intTemp >= 1 Then
@@ -158,12 +160,12 @@ Partial Public Class fmPositionen
 
     Private Sub btKomplett_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btKomplett.Click
         ' Books the full ordered quantity shown on screen and moves on.
-        kommissionieren(CDbl(Me.lblBestellt.Text))
+        If lblBestellt.Text <> "" Then kommissionieren(CDbl(Me.lblBestellt.Text))
         navi_vor()
     End Sub
 
     Private Sub btStueck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btStueck.Click
-        If txtStueck.Text <> "" Then
+        If IsNumeric(txtStueck.Text) And IsNumeric(lblBestellt.Text) Then
             ' A quantity above or below the ordered amount is booked only after confirmation. An
             ' equal quantity is booked directly. The input is cleared only when a booking is made.
             If CDbl(txtStueck.Text) > CDbl(lblBestellt.Text) Then

@@ -132,7 +132,7 @@ Public Class fmStart
                 Abgleich(4) 'vollständig kommissioniert
             End If
             'txtVorgangsnummer auf den Platzhaltertext zurücksetzen
-            txtVorgangsnummer.Text = " Vorgangsnummer"
+            If boBearbeitungGestartet = False Then txtVorgangsnummer.Text = " Vorgangsnummer"
         End If
     End Sub
 
@@ -179,13 +179,13 @@ Public Class fmStart
             dsAuftrag = cl_Datenbank.GetDataSet("SELECT Auftrag FROM Auftrag WHERE Vorgangsnummer = '" & strNummer.Replace("\", "\\").Replace("'", "''") & "' AND Mandant = " & cl_Dateien.LeseXML("Mandant") & ";")
         End If
         If dsAuftrag.Tables(0).Rows.Count > 0 Then
-            strNummer = dsAuftrag.Tables(0).Rows(0).Item(0).ToString
+            strVorgangsnummer = dsAuftrag.Tables(0).Rows(0).Item(0).ToString
         Else
             strNummer = ""
         End If
 
         'Timer starten
-        If boBearbeitungGestartet = False Then
+        If boBearbeitungGestartet = False And strNummer <> "" Then
             tmTimer.Enabled = True
             dtZeitDifferenz = DateTime.Now
             dtZeitStart = DateTime.Now
@@ -197,7 +197,6 @@ Public Class fmStart
         If strNummer <> "" And strNummer <> " Vorgangsnummer" Then
             'Vorgangsnummer speichern
             txtVorgangsnummer.Text = strNummer
-            strVorgangsnummer = strNummer
             'fmPositionen anzeigen
             fmPositionen.Show()
         Else

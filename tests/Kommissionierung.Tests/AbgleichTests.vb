@@ -24,9 +24,15 @@ Public Class AbgleichTests
         Dim p As fmPositionen = Hilfe.Kommissioniere("V-100")
         Hilfe.Druecke(p.btNächster)
         Hilfe.Druecke(p.btKomplett)
+        Hilfe.Druecke(p.btnClose)
         Hilfe.Antworten.Enqueue(DialogResult.No)
         Hilfe.Druecke(My.Forms.fmStart.btBearbUebertragen)
         Assert.AreEqual("2", Hilfe.Lies("SELECT Status FROM Auftrag WHERE Auftrag = @0", 100))
+        ' Der Auftrag bleibt offen und lässt sich fortsetzen.
+        Assert.AreEqual("V-100", My.Forms.fmStart.txtVorgangsnummer.Text)
+        Hilfe.Druecke(My.Forms.fmStart.btBearbStart)
+        Hilfe.Warte(Function() Form.ActiveForm Is p)
+        Assert.AreEqual("3 von 4", p.lblPosition.Text)
 
         Hilfe.Antworten.Enqueue(DialogResult.Yes)
         Hilfe.Antworten.Enqueue(DialogResult.OK)

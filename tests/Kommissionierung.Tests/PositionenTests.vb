@@ -1,12 +1,21 @@
 Public Class PositionenTests
     <Test>
-    Public Sub Unbekannte_Vorgangsnummer()
+    Public Sub Unbekannte_oder_fremde_Vorgangsnummer()
         Hilfe.NeuMitDaten()
         Hilfe.Auftrag()
-        My.Forms.fmStart.txtVorgangsnummer.Text = "V-999"
-        Hilfe.Druecke(My.Forms.fmStart.btBearbStart)
+        Dim s As fmStart = My.Forms.fmStart
+        s.txtVorgangsnummer.Text = "V-999"
+        Hilfe.Druecke(s.btBearbStart)
         Assert.AreEqual({"Bitte geben Sie eine gültige Vorgangsnummer ein."}, Hilfe.Meldungen)
         Assert.IsFalse(My.Forms.fmPositionen.Visible)
+        Assert.IsFalse(s.boBearbeitungGestartet)
+        Assert.IsTrue(s.txtVorgangsnummer.Enabled)
+        Assert.AreEqual("Kommissionieren", s.btBearbStart.Text)
+
+        ' Ein Auftrag der Auftragsart 2 desselben Mandanten bringt keine Positionen.
+        Hilfe.Einfuegen("Auftrag", {104, "V-104", "1", "2", 1, "2026-12-01"})
+        Hilfe.Einfuegen("Positionen", {505, 104, 1, 3, 1, 0})
+        Assert.AreEqual(0, Hilfe.Kommissioniere("V-104").dsPositionen.Tables("table").Rows.Count)
     End Sub
 
     <Test>
@@ -35,7 +44,9 @@ Public Class PositionenTests
         Assert.AreEqual("3 von 4 A-100", p.lblPosition.Text & " " & p.lblArtikelnummer.Text)
         p.txtPosition.Text = "5"
         Hilfe.Druecke(p.btPosition)
-        Assert.AreEqual({"Bitte geben Sie eine gültige Positionsnummer ein."}, Hilfe.Meldungen)
+        p.txtPosition.Text = "x"
+        Hilfe.Druecke(p.btPosition)
+        Assert.AreEqual({"Bitte geben Sie eine gültige Positionsnummer ein.", "Bitte geben Sie eine gültige Positionsnummer ein."}, Hilfe.Meldungen)
         Assert.AreEqual("3 von 4", p.lblPosition.Text)
     End Sub
 
@@ -59,6 +70,8 @@ Public Class PositionenTests
         Hilfe.Auftrag()
         Dim p As fmPositionen = Hilfe.Kommissioniere("V-100")
         Hilfe.Druecke(p.btNächster)
+        p.txtStueck.Text = "x"
+        Hilfe.Druecke(p.btStueck)
         p.txtStueck.Text = "5"
         Hilfe.Antworten.Enqueue(DialogResult.No)
         Hilfe.Druecke(p.btStueck)
