@@ -3,14 +3,12 @@ Friend Class cl_Login
     '### Rückgabe: 0 = User-ID; 1 = Datum
 
     Function PruefeBarcode(ByVal strBarcode As String) As String
-        strBarcode = strBarcode.Replace("00", "")
         Dim user_and_time() As String = New String(2) {}
         Dim strMitarbeiter As String = ""
         Dim strZeit As String = ""
 
-        user_and_time = strBarcode.Split("0"c)
+        user_and_time = strBarcode.Split(New String() {"0userid"}, 2, StringSplitOptions.None)
         strMitarbeiter = user_and_time(0)
-        strMitarbeiter = strMitarbeiter.Replace("00", "")
         strZeit = user_and_time(1)
         strZeit = strZeit.Replace("userid", "")
 

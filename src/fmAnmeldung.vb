@@ -56,7 +56,7 @@ Public Class fmAnmeldung
     Private Sub btAnmelden_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btAnmelden.Click
 
         If Not boAngemeldet Then
-            If cl_Datenbank.HoleMitarbeiterID(cbAnmeldename.SelectedItem.ToString, txtPasswort.Text) Then
+            If cl_Datenbank.HoleMitarbeiterID(CStr(cbAnmeldename.SelectedItem), txtPasswort.Text) Then
                 boAngemeldet = True
                 fmStart.btAnmelden.Text = "Abmelden"
                 If cl_Datei.SchreibeXML("letzterBenutzer", cbAnmeldename.SelectedItem.ToString) = False Then
@@ -83,24 +83,30 @@ Public Class fmAnmeldung
             If InStr(txtPasswort.Text.ToLower, "login") > 0 And InStr(txtPasswort.Text.ToLower, "userid") > 0 Then
                 Dim intStelle As Integer = 0
                 Dim strID(2) As String
-                strID = PruefeBarcode(txtPasswort.Text.ToLower).Split(CChar(";"))
+                Try
+                    strID = PruefeBarcode(txtPasswort.Text.ToLower).Split(CChar(";"))
 
-                If strSQLType = "mssql" Then
-                    cl_Datei.SchreibeXML("letzterBenutzer", cl_Datenbank.GetDataSet( _
-                          "SELECT Anmeldename FROM Mitarbeiter WHERE Mandant = " + cl_Datei.LeseXML("Mandant") + " AND Mitarbeiter = '" + strID(1).Replace("'", "''") + "' AND Art < 200;").Tables(0).Rows(0).Item(0).ToString)
-                Else
-                    cl_Datei.SchreibeXML("letzterBenutzer", cl_Datenbank.GetDataSet( _
-                       "SELECT Anmeldename FROM Mitarbeiter WHERE Mandant = " + cl_Datei.LeseXML("Mandant") + " AND Mitarbeiter = '" + strID(1).Replace("'", "''") + "' AND Art < 200;").Tables(0).Rows(0).Item(0).ToString)
-                End If
+                    If strSQLType = "mssql" Then
+                        cl_Datei.SchreibeXML("letzterBenutzer", cl_Datenbank.GetDataSet( _
+                              "SELECT Anmeldename FROM Mitarbeiter WHERE Mandant = " + cl_Datei.LeseXML("Mandant") + " AND Mitarbeiter = '" + strID(1).Replace("'", "''") + "' AND Art < 200;").Tables(0).Rows(0).Item(0).ToString)
+                    Else
+                        cl_Datei.SchreibeXML("letzterBenutzer", cl_Datenbank.GetDataSet( _
+                           "SELECT Anmeldename FROM Mitarbeiter WHERE Mandant = " + cl_Datei.LeseXML("Mandant") + " AND Mitarbeiter = '" + strID(1).Replace("'", "''") + "' AND Art < 200;").Tables(0).Rows(0).Item(0).ToString)
+                    End If
+                Catch ex As Exception
+                    'Keine ID im Barcode oder kein Mitarbeiter zu dieser ID
+                    boAngemeldet = False
+                    MessageBox.Show("Falsche Eingabe!", "Anmeldung", _
+                        MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    Exit Sub
+                End Try
 
                 boAngemeldet = True
                 fmStart.btAnmelden.Text = "Abmelden"
                 fmStart.lblBenutzer.Text = cl_Datei.LeseXML("letzterBenutzer")
                 Me.Hide()
             Else
-                boAngemeldet = False
-                MessageBox.Show("Falsche Eingabe!", "Anmeldung", _
-                    MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                btAnmelden_Click(sender, e)
             End If
         End If
 
@@ -110,9 +116,7 @@ Public Class fmAnmeldung
 
         Dim astr(2) As String
 
-        strBarcode = strBarcode.Replace("00", "")
-
-        astr = strBarcode.Split(CChar("0"))
+        astr = strBarcode.Split(New String() {"0userid"}, 2, StringSplitOptions.None)
 
 
         Dim strMitarbeitername As String = astr(0).Replace("00", "")

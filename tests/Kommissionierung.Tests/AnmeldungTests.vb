@@ -19,21 +19,34 @@ Public Class AnmeldungTests
     Public Sub Falsches_Passwort_bleibt_abgemeldet()
         Hilfe.NeuMitDaten()
         Hilfe.Anmelden("falsch")
-        Assert.AreEqual({"Falsche Eingabe!"}, Hilfe.Meldungen)
+        My.Forms.fmAnmeldung.cbAnmeldename.SelectedItem = Nothing
+        Hilfe.Druecke(My.Forms.fmAnmeldung.btAnmelden)
+        Assert.AreEqual({"Falsche Eingabe!", "Falsche Eingabe!"}, Hilfe.Meldungen)
         Assert.IsFalse(My.Forms.fmAnmeldung.boAngemeldet)
         Assert.AreEqual("Nicht angemeldet!", My.Forms.fmStart.lblBenutzer.Text)
+    End Sub
+
+    Private Sub Scanne(ByVal barcode As String)
+        My.Forms.fmAnmeldung.txtPasswort.Text = barcode
+        Hilfe.Loese(My.Forms.fmAnmeldung.txtPasswort, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
     End Sub
 
     <Test>
     Public Sub Anmelden_mit_Barcode()
         Hilfe.NeuMitDaten()
+        Hilfe.Einfuegen("Mitarbeiter", {100, "1", "emil", "e", 1})
         Dim f As fmAnmeldung = My.Forms.fmAnmeldung
         Hilfe.Zeige(f)
-        f.txtPasswort.Text = "LOGIN0USERID8"
-        Hilfe.Loese(f.txtPasswort, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+        Scanne("LOGIN0USERID55")
+        Assert.AreEqual({"Falsche Eingabe!"}, Hilfe.Meldungen)
+        Assert.IsFalse(f.boAngemeldet)
+
+        Scanne("LOGIN0USERID8")
         Assert.IsTrue(f.boAngemeldet)
         Assert.AreEqual("bernd", My.Forms.fmStart.lblBenutzer.Text)
         Assert.AreEqual("bernd", Hilfe.Einstellung("letzterBenutzer"))
+        Scanne("LOGIN0USERID100")
+        Assert.AreEqual("emil", My.Forms.fmStart.lblBenutzer.Text)
     End Sub
 
     <Test>
