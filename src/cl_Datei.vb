@@ -26,7 +26,7 @@ Friend Class cl_Datei
         For count = firstindex To lastindex
             ergebnis &= x.InnerXml(count)
         Next
-        Return ergebnis
+        Return Net.WebUtility.HtmlDecode(ergebnis)
     End Function
 
     Public Function SchreibeXML(ByVal strElement As String, ByVal strWert As String) As Boolean
@@ -56,7 +56,7 @@ Friend Class cl_Datei
             strTag2 &= x.InnerXml(count)
         Next
 
-        ergebnis = strTag1 & strWert & strTag2
+        ergebnis = strTag1 & Security.SecurityElement.Escape(strWert) & strTag2
 
         x.InnerXml = ergebnis
 

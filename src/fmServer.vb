@@ -20,7 +20,7 @@ Public Class fmServer
 
         If SpeichereVerbindung(txtServer.Text, txtDatenbank.Text, txtBenutzer.Text, txtPasswort.Text, ErmittleServertyp()) = False Then
             MsgBox("Speichern fehlgeschlagen!" + Chr(13) + "Ein Fehlerprotokoll wurde erstellt.", MsgBoxStyle.Critical, "Fehler")
-
+            Exit Sub
         End If
 
         ' The test uses the connection string read back from the settings file, not the text

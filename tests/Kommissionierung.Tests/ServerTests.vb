@@ -35,5 +35,12 @@ Public Class ServerTests
         Hilfe.Zeige(f)
         Assert.AreEqual({"db1", "lager", "ich", "pw"}, {f.txtServer.Text, f.txtDatenbank.Text, f.txtBenutzer.Text, f.txtPasswort.Text})
         Assert.IsTrue(f.rbMySQL.Checked)
+
+        ' Werte mit Zeichen, die in XML etwas bedeuten, werden gespeichert und so wieder gelesen.
+        f.txtPasswort.Text = "p&w<1>"
+        Hilfe.Druecke(f.btSpeichern)
+        Hilfe.Zeige(f)
+        Assert.AreEqual("p&w<1>", f.txtPasswort.Text)
+        Assert.AreEqual("Server=db1;Database=lager;Uid=ich;Pwd=p&w<1>;", Hilfe.Einstellung("connString"))
     End Sub
 End Class
