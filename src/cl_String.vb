@@ -1,10 +1,8 @@
 Friend Class cl_String
 
     Function MSSQLtoMysql(ByVal strCommand As String) As String
-        strCommand = strCommand.Replace("'", "''")
         strCommand = strCommand.Replace("`", "``")
         strCommand = strCommand.Replace("\", "\\")
-        strCommand = strCommand.Replace(" ", "  ")
         strCommand = strCommand.Replace("ISNULL", "IFNULL")
 
         Return strCommand
