@@ -50,6 +50,11 @@ Public Class AnmeldungTests
     End Sub
 
     <Test>
+    Public Sub cl_Login_liest_Nullen_im_Barcode()
+        Assert.AreEqual("100;1030", New cl_Login().PruefeBarcode("1000userid1030"))
+    End Sub
+
+    <Test>
     Public Sub Abmelden()
         Hilfe.NeuMitDaten()
         Hilfe.Anmelden()
