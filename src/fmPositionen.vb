@@ -39,14 +39,14 @@ Partial Public Class fmPositionen
         Me.Hide()
     End Sub
 
-    Private Sub KundenListe_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub Positionen_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' The close is cancelled and the form only hidden, so the loaded positions, the current
         ' index and the collected booking rows survive until the form is shown again.
         Me.Hide()
         e.Cancel = True
     End Sub
 
-    Private Sub KundenListe_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
+    Private Sub Positionen_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
         strSQLType = cl_Dateien.LeseXML("sql")
         Dim start As Integer = 0
         Dim end_ As Integer = 1
