@@ -49,12 +49,11 @@ Friend Class cl_Datenbank
         If cl_Datei.LeseXML("sql") = "mysql" Then
             Try
                 Dim conn As New CoreLab.MySql.MySqlConnection(connString)
-                Dim betrag As New CoreLab.MySql.MySqlCommand(strCommando, conn)
-                Dim sdadapter As New CoreLab.MySql.MySqlDataAdapter(betrag)
+                Dim cmdCommando As New CoreLab.MySql.MySqlCommand(strCommando, conn)
 
-                betrag.Connection.Open()
-                betrag.ExecuteNonQuery()
-                betrag.Connection.Close()
+                cmdCommando.Connection.Open()
+                cmdCommando.ExecuteNonQuery()
+                cmdCommando.Connection.Close()
 
                 Return True
             Catch ex As Exception
@@ -63,12 +62,11 @@ Friend Class cl_Datenbank
         ElseIf cl_Datei.LeseXML("sql") = "mssql" Then
             Try
                 Dim conn As New SqlClient.SqlConnection(connString)
-                Dim betrag As New SqlClient.SqlCommand(strCommando, conn)
-                Dim sdadapter As New SqlClient.SqlDataAdapter(betrag)
+                Dim cmdCommando As New SqlClient.SqlCommand(strCommando, conn)
 
-                betrag.Connection.Open()
-                betrag.ExecuteNonQuery()
-                betrag.Connection.Close()
+                cmdCommando.Connection.Open()
+                cmdCommando.ExecuteNonQuery()
+                cmdCommando.Connection.Close()
 
                 Return True
             Catch ex As Exception
