@@ -81,7 +81,6 @@ Public Class fmAnmeldung
 
         If e.KeyChar = ChrW(Keys.Enter) Then
             If InStr(txtPasswort.Text.ToLower, "login") > 0 And InStr(txtPasswort.Text.ToLower, "userid") > 0 Then
-                Dim intStelle As Integer = 0
                 Dim strID(2) As String
                 Try
                     strID = PruefeBarcode(txtPasswort.Text.ToLower).Split(CChar(";"))

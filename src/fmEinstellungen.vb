@@ -54,8 +54,6 @@ Public Class fmEinstellungen
                 Me.boVerbindung = False
                 MsgBox("Keine Verbindung zur Datenbank!", MsgBoxStyle.Exclamation)
             Else
-                Dim intCount As Integer = 0
-
                 Dim strAktuelleAuftragsart As String = cl_Dateien.LeseXML("Auftragsart")
                 Dim strAktuellerMandant As String = cl_Dateien.LeseXML("Mandant")
                 Dim strAktuellesLager As String = cl_Dateien.LeseXML("Lager")

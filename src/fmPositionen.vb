@@ -48,8 +48,6 @@ Partial Public Class fmPositionen
 
     Private Sub Positionen_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus, MyBase.Activated
         strSQLType = cl_Dateien.LeseXML("sql")
-        Dim start As Integer = 0
-        Dim end_ As Integer = 1
         Me.lblArtikelnummer.Text = ""
         Me.lblBestellt.Text = ""
         Me.lblLieferbar.Text = ""
@@ -211,7 +209,6 @@ Partial Public Class fmPositionen
         Dim drAuftrag As DataRow
         Dim drSeriennummer As DataRow
         Dim intQuerSummeAuftrag As Integer = 0
-        Dim intQuerSummeSeriennummer As Integer = 0
         Dim boTemp As Boolean = False
 
         If lblSNPflicht.Text.ToLower = "true" Then

@@ -103,8 +103,6 @@ Public Class fmServer
     ''' nothing.
     ''' </summary>
     Private Function ErmittleServertyp() As String
-        Dim ServerTyp As String = ""
-
         If rbMSSQL.Checked = True Then
             Return "mssql"
         ElseIf rbMySQL.Checked = True Then
