@@ -220,7 +220,7 @@ Partial Public Class fmPositionen
                 drAuftrag("Position") = lblPos.Text
                 ' Every row of the loop carries the whole quantity, while Menge is 1 per serial
                 ' number.
-                drAuftrag("Lieferanzahl") = CDbl(douAnzahl)
+                drAuftrag("Lieferanzahl") = douAnzahl
                 drAuftrag("Zaehler") = lblZaehler.Text
 
                 drSeriennummer = dtSeriennummer.NewRow
@@ -249,7 +249,7 @@ Partial Public Class fmPositionen
             drAuftrag = dtAuftrag.NewRow
             drAuftrag("Auftrag") = fmStart.strVorgangsnummer
             drAuftrag("Position") = lblPos.Text
-            drAuftrag("Lieferanzahl") = CDbl(douAnzahl)
+            drAuftrag("Lieferanzahl") = douAnzahl
             drAuftrag("Zaehler") = lblZaehler.Text
             ' A position that already has a row is not added again, so the first booked quantity
             ' stays.

@@ -122,7 +122,7 @@ Public Class fmStart
 
     Private Sub btBearbUebertragen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBearbUebertragen.Click
         If boBearbeitungGestartet = True Then
-            If System.Convert.ToInt32(fmPositionen.dsPositionen.Tables("table").Rows.Count) > System.Convert.ToInt32(fmPositionen.dtAuftrag.Rows.Count) Then
+            If fmPositionen.dsPositionen.Tables("table").Rows.Count > fmPositionen.dtAuftrag.Rows.Count Then
                 'noch nicht alles kommissioniert
                 If MsgBox("Es wurden nicht alle Positionen bearbeitet! Fortfahren?", MsgBoxStyle.YesNo, "Hinweis") = MsgBoxResult.Yes Then
                     'ja weiter machen
@@ -244,11 +244,11 @@ Public Class fmStart
 
         'Auftrag updaten
         If strSQLType = "mssql" Then
-            For intStBz = 0 To System.Convert.ToInt32(fmPositionen.dtAuftrag.Rows.Count) - 1
+            For intStBz = 0 To fmPositionen.dtAuftrag.Rows.Count - 1
                 cl_Datenbank.SQLCommando("Update Positionen SET Lieferanzahl = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(2).ToString.Replace(",", ".")) & "' WHERE Zaehler = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(3)) & "'")
             Next
         Else
-            For intStBz = 0 To System.Convert.ToInt32(fmPositionen.dtAuftrag.Rows.Count) - 1
+            For intStBz = 0 To fmPositionen.dtAuftrag.Rows.Count - 1
                 cl_Datenbank.SQLCommando("Update Positionen SET Lieferanzahl = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(2).ToString.Replace(",", ".")) & "' WHERE Zaehler = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(3)) & "'")
             Next
         End If
@@ -268,7 +268,7 @@ Public Class fmStart
         Dim intLagerbestand As Integer
 
         If strSQLType = "mssql" Then
-            For intStBz = 0 To System.Convert.ToInt32(fmPositionen.dtSeriennummer.Rows.Count) - 1
+            For intStBz = 0 To fmPositionen.dtSeriennummer.Rows.Count - 1
                 intLagerbestand = Nothing
 
                 'Sn kopieren
@@ -291,7 +291,7 @@ Public Class fmStart
             Next
         Else
             'mysql
-            For intStBz = 0 To System.Convert.ToInt32(fmPositionen.dtSeriennummer.Rows.Count) - 1
+            For intStBz = 0 To fmPositionen.dtSeriennummer.Rows.Count - 1
                 intLagerbestand = Nothing
 
                 'Sn kopieren
