@@ -18,15 +18,15 @@ Public Class fmEinstellungen
         ' Each value is written on its own; a failed write shows a message but the remaining
         ' values are still saved and the form still hides.
         If cl_Dateien.SchreibeXML("Auftragsart", cbAuftragsart.SelectedValue) = False Then
-            MsgBox("Speichern fehlgeschlagen!" & Chr(13) & "Ein Fehlerprotokoll wurde erstellt.", 16, "Fehler")
+            MsgBox("Speichern fehlgeschlagen!" & Chr(13) & "Ein Fehlerprotokoll wurde erstellt.", MsgBoxStyle.Critical, "Fehler")
         End If
 
         If cl_Dateien.SchreibeXML("Mandant", cbMandant.SelectedValue) = False Then
-            MsgBox("Speichern fehlgeschlagen!" & Chr(13) & "Ein Fehlerprotokoll wurde erstellt.", 16, "Fehler")
+            MsgBox("Speichern fehlgeschlagen!" & Chr(13) & "Ein Fehlerprotokoll wurde erstellt.", MsgBoxStyle.Critical, "Fehler")
         End If
 
         If cl_Dateien.SchreibeXML("Lager", cbLagerort.SelectedValue) = False Then
-            MsgBox("Speichern fehlgeschlagen!" & Chr(13) & "Ein Fehlerprotokoll wurde erstellt.", 16, "Fehler")
+            MsgBox("Speichern fehlgeschlagen!" & Chr(13) & "Ein Fehlerprotokoll wurde erstellt.", MsgBoxStyle.Critical, "Fehler")
         End If
 
         Me.Hide()
