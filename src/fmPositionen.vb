@@ -208,13 +208,13 @@ Partial Public Class fmPositionen
     Private Sub kommissionieren(ByVal douAnzahl As Double)
         Dim drAuftrag As DataRow
         Dim drSeriennummer As DataRow
-        Dim intQuerSummeAuftrag As Integer = 0
+        Dim intZeile As Integer = 0
         Dim boTemp As Boolean = False
 
         If lblSNPflicht.Text.ToLower = "true" Then
 
             ' For a quantity of 3 this prompts three times and adds three rows to each table.
-            For intQuerSummeAuftrag = 0 To douAnzahl - 1
+            For intZeile = 0 To douAnzahl - 1
                 drAuftrag = dtAuftrag.NewRow
                 drAuftrag("Auftrag") = fmStart.strVorgangsnummer
                 drAuftrag("Position") = lblPos.Text
@@ -253,8 +253,8 @@ Partial Public Class fmPositionen
             drAuftrag("Zaehler") = lblZaehler.Text
             ' A position that already has a row is not added again, so the first booked quantity
             ' stays.
-            For intQuerSummeAuftrag = 0 To dtAuftrag.Rows.Count - 1
-                If dtAuftrag.Rows(intQuerSummeAuftrag).Item(1).ToString = drAuftrag("Position").ToString Then
+            For intZeile = 0 To dtAuftrag.Rows.Count - 1
+                If dtAuftrag.Rows(intZeile).Item(1).ToString = drAuftrag("Position").ToString Then
                     boTemp = True
                     Exit For
                 Else

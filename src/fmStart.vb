@@ -215,7 +215,7 @@ Public Class fmStart
         btEinstellungen.Enabled = False
         btBeenden.Enabled = False
 
-        Dim intStBz As Integer = 0
+        Dim intZeile As Integer = 0
         tmTimer.Enabled = False
 
         boBearbeitungGestartet = False
@@ -244,12 +244,12 @@ Public Class fmStart
 
         'Auftrag updaten
         If strSQLType = "mssql" Then
-            For intStBz = 0 To fmPositionen.dtAuftrag.Rows.Count - 1
-                cl_Datenbank.SQLCommando("Update Positionen SET Lieferanzahl = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(2).ToString.Replace(",", ".")) & "' WHERE Zaehler = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(3)) & "'")
+            For intZeile = 0 To fmPositionen.dtAuftrag.Rows.Count - 1
+                cl_Datenbank.SQLCommando("Update Positionen SET Lieferanzahl = '" & SqlText(fmPositionen.dtAuftrag.Rows(intZeile).Item(2).ToString.Replace(",", ".")) & "' WHERE Zaehler = '" & SqlText(fmPositionen.dtAuftrag.Rows(intZeile).Item(3)) & "'")
             Next
         Else
-            For intStBz = 0 To fmPositionen.dtAuftrag.Rows.Count - 1
-                cl_Datenbank.SQLCommando("Update Positionen SET Lieferanzahl = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(2).ToString.Replace(",", ".")) & "' WHERE Zaehler = '" & SqlText(fmPositionen.dtAuftrag.Rows(intStBz).Item(3)) & "'")
+            For intZeile = 0 To fmPositionen.dtAuftrag.Rows.Count - 1
+                cl_Datenbank.SQLCommando("Update Positionen SET Lieferanzahl = '" & SqlText(fmPositionen.dtAuftrag.Rows(intZeile).Item(2).ToString.Replace(",", ".")) & "' WHERE Zaehler = '" & SqlText(fmPositionen.dtAuftrag.Rows(intZeile).Item(3)) & "'")
             Next
         End If
 
@@ -268,48 +268,48 @@ Public Class fmStart
         Dim intLagerbestand As Integer
 
         If strSQLType = "mssql" Then
-            For intStBz = 0 To fmPositionen.dtSeriennummer.Rows.Count - 1
+            For intZeile = 0 To fmPositionen.dtSeriennummer.Rows.Count - 1
                 intLagerbestand = Nothing
 
                 'Sn kopieren
-                cl_Datenbank.SQLCommando("INSERT INTO Seriennummer(Posten,Menge,Seriennummer,Ausgeliefert) VALUES('" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(0)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(1)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "','1')")
+                cl_Datenbank.SQLCommando("INSERT INTO Seriennummer(Posten,Menge,Seriennummer,Ausgeliefert) VALUES('" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(0)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(1)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "','1')")
 
                 'Artikelbestand ändern
                 Try
-                    intLagerbestand = CType(cl_Datenbank.GetDataSet("SELECT Menge FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(4)) & "')").Tables("table").Rows(0).Item(0), System.Int32)
+                    intLagerbestand = CType(cl_Datenbank.GetDataSet("SELECT Menge FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(4)) & "')").Tables("table").Rows(0).Item(0), System.Int32)
                 Catch ex As Exception
                     intLagerbestand = 0
                 End Try
 
-                If intLagerbestand > fmPositionen.dtSeriennummer.Rows(intStBz).Item(1) Then
+                If intLagerbestand > fmPositionen.dtSeriennummer.Rows(intZeile).Item(1) Then
                     'Nur die Menge abziehen
-                    cl_Datenbank.SQLCommando("UPDATE Artikel_Ser SET Menge = (" & intLagerbestand & " - " & System.Convert.ToDouble(fmPositionen.dtSeriennummer.Rows(intStBz).Item(1)).ToString(System.Globalization.CultureInfo.InvariantCulture) & ") WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(4)) & "')")
-                ElseIf intLagerbestand = fmPositionen.dtSeriennummer.Rows(intStBz).Item(1) Then
+                    cl_Datenbank.SQLCommando("UPDATE Artikel_Ser SET Menge = (" & intLagerbestand & " - " & System.Convert.ToDouble(fmPositionen.dtSeriennummer.Rows(intZeile).Item(1)).ToString(System.Globalization.CultureInfo.InvariantCulture) & ") WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(4)) & "')")
+                ElseIf intLagerbestand = fmPositionen.dtSeriennummer.Rows(intZeile).Item(1) Then
                     'Alles vom Lager nehmen
-                    cl_Datenbank.SQLCommando("DELETE FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(4)) & "')")
+                    cl_Datenbank.SQLCommando("DELETE FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(4)) & "')")
                 End If
             Next
         Else
             'mysql
-            For intStBz = 0 To fmPositionen.dtSeriennummer.Rows.Count - 1
+            For intZeile = 0 To fmPositionen.dtSeriennummer.Rows.Count - 1
                 intLagerbestand = Nothing
 
                 'Sn kopieren
-                cl_Datenbank.SQLCommando("INSERT INTO Seriennummer(Posten,Menge,Seriennummer,Ausgeliefert) VALUES('" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(0)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(1)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "','1')")
+                cl_Datenbank.SQLCommando("INSERT INTO Seriennummer(Posten,Menge,Seriennummer,Ausgeliefert) VALUES('" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(0)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(1)) & "','" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "','1')")
 
                 'Artikelbestand ändern
                 Try
-                    intLagerbestand = CType(cl_Datenbank.GetDataSet("SELECT Menge FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(4)) & "')").Tables("table").Rows(0).Item(0), System.Int32)
+                    intLagerbestand = CType(cl_Datenbank.GetDataSet("SELECT Menge FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(4)) & "')").Tables("table").Rows(0).Item(0), System.Int32)
                 Catch ex As Exception
                     intLagerbestand = 0
                 End Try
 
-                If intLagerbestand > fmPositionen.dtSeriennummer.Rows(intStBz).Item(1) Then
+                If intLagerbestand > fmPositionen.dtSeriennummer.Rows(intZeile).Item(1) Then
                     'Nur die Menge abziehen
-                    cl_Datenbank.SQLCommando("UPDATE Artikel_Ser SET Menge = (" & intLagerbestand & " - " & System.Convert.ToDouble(fmPositionen.dtSeriennummer.Rows(intStBz).Item(1)).ToString(System.Globalization.CultureInfo.InvariantCulture) & ") WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(4)) & "')")
-                ElseIf intLagerbestand = fmPositionen.dtSeriennummer.Rows(intStBz).Item(1) Then
+                    cl_Datenbank.SQLCommando("UPDATE Artikel_Ser SET Menge = (" & intLagerbestand & " - " & System.Convert.ToDouble(fmPositionen.dtSeriennummer.Rows(intZeile).Item(1)).ToString(System.Globalization.CultureInfo.InvariantCulture) & ") WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(4)) & "')")
+                ElseIf intLagerbestand = fmPositionen.dtSeriennummer.Rows(intZeile).Item(1) Then
                     'Alles vom Lager nehmen
-                    cl_Datenbank.SQLCommando("DELETE FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intStBz).Item(4)) & "')")
+                    cl_Datenbank.SQLCommando("DELETE FROM Artikel_Ser WHERE Seriennummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(2)) & "' AND Artikel = (SELECT Artikel FROM Artikel WHERE Artikelnummer = '" & SqlText(fmPositionen.dtSeriennummer.Rows(intZeile).Item(4)) & "')")
                 End If
             Next
 
